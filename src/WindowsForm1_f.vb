@@ -1,6 +1,14 @@
 Imports System.Globalization
 Partial Class WindowsForm1_f
 
+    Public Shared ALL_ARGUMENTS_APPLICATIONS As String() = {}
+    Public txt1 As String
+    Public check_connection As Boolean
+    Public read_versionfile As String
+    Public version_software As String
+    Public read_discreption As String
+    Public check_confirm_update As String
+
     Public Sub New()
         Me.InitializeComponent()
     End Sub
@@ -135,17 +143,17 @@ Partial Class WindowsForm1_f
         Try
             check_connection = VelerSoftware_GeneralPlugin_Connecter_Internet.IsConnected()
             If check_connection = True Then
-                Shell("aria2c https://updates.example/FRtoTN_Traductor/version.txt", AppWinStyle.Hide, True)
+                Shell("aria2c " & ConfigurationManager.AppSettings("UpdateServer") & "/FRtoTN_Traductor/version.txt", AppWinStyle.Hide, True)
                 read_versionfile = My.Computer.FileSystem.ReadAllText("" & Application.StartupPath & "/version.txt", System.Text.Encoding.Default)
                 My.Computer.FileSystem.DeleteFile("" & Application.StartupPath & "/version.txt", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                 version_software = My.Application.Info.Version.ToString()
                 If version_software < "" & read_versionfile & "" Then
-                    Shell("aria2c https://updates.example/FRtoTN_Traductor/updateDiscreption.txt", AppWinStyle.Hide, True)
+                    Shell("aria2c " & ConfigurationManager.AppSettings("UpdateServer") & "/FRtoTN_Traductor/updateDiscreption.txt", AppWinStyle.Hide, True)
                     read_discreption = My.Computer.FileSystem.ReadAllText("" & Application.StartupPath & "/updateDiscreption.txt", System.Text.Encoding.Default)
                     My.Computer.FileSystem.DeleteFile("" & Application.StartupPath & "/updateDiscreption.txt", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                     check_confirm_update = MessageBox.Show("" & "Une nouvelle version disponible peut être installer" & Environment.NewLine & "" & Environment.NewLine & "Version : " & read_versionfile & "" & Environment.NewLine & "Description: " & read_discreption & "" & Environment.NewLine & "" & Environment.NewLine & "Voulez_vous l'installer ?", "FRtoTN Traductor", MessageBoxButtons.YesNo, MessageBoxIcon.Information).ToString
                     If check_confirm_update = "Yes" Then
-                        Shell("aria2c https://updates.example/FRtoTN_Traductor/Update.exe", AppWinStyle.Hide, True)
+                        Shell("aria2c " & ConfigurationManager.AppSettings("UpdateServer") & "/FRtoTN_Traductor/Update.exe", AppWinStyle.Hide, True)
                         Application.Exit()
                         System.Diagnostics.Process.Start("Updater.exe")
                     End If
