@@ -1,4 +1,5 @@
 Imports System.Globalization
+Imports System.Text.RegularExpressions
 Partial Class WindowsForm1_f
 
     Public Shared ALL_ARGUMENTS_APPLICATIONS As String() = {}
@@ -62,17 +63,18 @@ Partial Class WindowsForm1_f
             richTextBox2.Text = richTextBox2.Text.Replace("je", "ana")
             richTextBox2.Text = richTextBox2.Text.Replace("Je", "ana")
             richTextBox2.Text = richTextBox2.Text.Replace("veux", "inheb")
-            richTextBox2.Text = richTextBox2.Text.Replace("une", "")
-            richTextBox2.Text = richTextBox2.Text.Replace("un", "")
-            richTextBox2.Text = richTextBox2.Text.Replace("des", "")
-            richTextBox2.Text = richTextBox2.Text.Replace("du", "")
+            richTextBox2.Text = richTextBox2.Text.Replace("lever du soleil", "chourouk")
+            richTextBox2.Text = Regex.Replace(richTextBox2.Text, "\bune\b", "")
+            richTextBox2.Text = Regex.Replace(richTextBox2.Text, "\bun\b", "")
+            richTextBox2.Text = Regex.Replace(richTextBox2.Text, "\bdes\b", "")
+            richTextBox2.Text = Regex.Replace(richTextBox2.Text, "\bdu\b", "")
             richTextBox2.Text = richTextBox2.Text.Replace("comment çava", "labas")
             richTextBox2.Text = richTextBox2.Text.Replace("comment sava", "labas")
             richTextBox2.Text = richTextBox2.Text.Replace("comment çv", "labas")
             richTextBox2.Text = richTextBox2.Text.Replace("comment cava", "labas")
             richTextBox2.Text = richTextBox2.Text.Replace("comment cv", "labas")
             richTextBox2.Text = richTextBox2.Text.Replace("vous", "inti")
-            richTextBox2.Text = richTextBox2.Text.Replace("tu", "inti")
+            richTextBox2.Text = Regex.Replace(richTextBox2.Text, "\btu\b", "inti")
             richTextBox2.Text = richTextBox2.Text.Replace("çava", "labas")
             richTextBox2.Text = richTextBox2.Text.Replace("sava", "labas")
             richTextBox2.Text = richTextBox2.Text.Replace("çv", "labas")
@@ -103,11 +105,10 @@ Partial Class WindowsForm1_f
             richTextBox2.Text = richTextBox2.Text.Replace("plaisante", "infedlèk")
             richTextBox2.Text = richTextBox2.Text.Replace("polit", "motrobi")
             richTextBox2.Text = richTextBox2.Text.Replace("soit", "koun")
-            richTextBox2.Text = richTextBox2.Text.Replace("lever du soleil", "chourouk")
             richTextBox2.Text = richTextBox2.Text.Replace("est-ce que", "ya5i")
             richTextBox2.Text = richTextBox2.Text.Replace("t'est", "inti")
             richTextBox2.Text = richTextBox2.Text.Replace("moi", "ena")
-            richTextBox2.Text = richTextBox2.Text.Replace("et", "w")
+            richTextBox2.Text = Regex.Replace(richTextBox2.Text, "\bet\b", "w")
             richTextBox2.Text = richTextBox2.Text.Replace("toi", "inti")
             richTextBox2.Text = richTextBox2.Text.Replace("lui", "howa")
             richTextBox2.Text = richTextBox2.Text.Replace("nous sommes", "nahna")
@@ -143,19 +144,19 @@ Partial Class WindowsForm1_f
         Try
             check_connection = VelerSoftware_GeneralPlugin_Connecter_Internet.IsConnected()
             If check_connection = True Then
-                Shell("aria2c " & ConfigurationManager.AppSettings("UpdateServer") & "/FRtoTN_Traductor/version.txt", AppWinStyle.Hide, True)
+                Shell("aria2c -d """ & Application.StartupPath & """ " & ConfigurationManager.AppSettings("UpdateServer") & "/FRtoTN_Traductor/version.txt", AppWinStyle.Hide, True)
                 read_versionfile = My.Computer.FileSystem.ReadAllText("" & Application.StartupPath & "/version.txt", System.Text.Encoding.Default)
                 My.Computer.FileSystem.DeleteFile("" & Application.StartupPath & "/version.txt", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                 version_software = My.Application.Info.Version.ToString()
-                If version_software < "" & read_versionfile & "" Then
-                    Shell("aria2c " & ConfigurationManager.AppSettings("UpdateServer") & "/FRtoTN_Traductor/updateDiscreption.txt", AppWinStyle.Hide, True)
+                If New Version(version_software) < New Version(read_versionfile.Trim()) Then
+                    Shell("aria2c -d """ & Application.StartupPath & """ " & ConfigurationManager.AppSettings("UpdateServer") & "/FRtoTN_Traductor/updateDiscreption.txt", AppWinStyle.Hide, True)
                     read_discreption = My.Computer.FileSystem.ReadAllText("" & Application.StartupPath & "/updateDiscreption.txt", System.Text.Encoding.Default)
                     My.Computer.FileSystem.DeleteFile("" & Application.StartupPath & "/updateDiscreption.txt", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                     check_confirm_update = MessageBox.Show("" & "Une nouvelle version disponible peut être installer" & Environment.NewLine & "" & Environment.NewLine & "Version : " & read_versionfile & "" & Environment.NewLine & "Description: " & read_discreption & "" & Environment.NewLine & "" & Environment.NewLine & "Voulez_vous l'installer ?", "FRtoTN Traductor", MessageBoxButtons.YesNo, MessageBoxIcon.Information).ToString
                     If check_confirm_update = "Yes" Then
-                        Shell("aria2c " & ConfigurationManager.AppSettings("UpdateServer") & "/FRtoTN_Traductor/Update.exe", AppWinStyle.Hide, True)
+                        Shell("aria2c -d """ & Application.StartupPath & """ " & ConfigurationManager.AppSettings("UpdateServer") & "/FRtoTN_Traductor/Update.exe", AppWinStyle.Hide, True)
                         Application.Exit()
-                        System.Diagnostics.Process.Start("Updater.exe")
+                        System.Diagnostics.Process.Start("" & Application.StartupPath & "/Updater.exe")
                     End If
                 Else
                     MessageBox.Show("" & "Vous avez la derrnière version du logiciel" & Environment.NewLine & "Version : " & read_versionfile & "", "FRtoTN Traductor", MessageBoxButtons.OK, MessageBoxIcon.Information).ToString()

@@ -18,6 +18,9 @@ Public Class FormTests
             form.richTextBox1.Text = "Bonjour maman, j'aime le fromage et la tomate"
             form.button2.PerformClick()
             Assert.Equal("sbah il 5ir mama, ana inhib le jbin w la tmatim", form.richTextBox2.Text)
+            form.richTextBox1.Text = "tunisien, univércité, violet, lever du soleil, la lune"
+            form.button2.PerformClick()
+            Assert.Equal("tounsi, jém3a, move, chourouk, la lune", form.richTextBox2.Text)
             form.richTextBox1.Text = ""
             form.button2.PerformClick()
             Assert.Equal("", form.richTextBox2.Text)

@@ -1,7 +1,8 @@
 ' The update check against a stand-in update server on loopback: Python's http.server on the port of the tests' App.config.
 Public Class UpdateTests
 
-    ' Serves version (none when Nothing), clicks "Rechercher des mise a jours" and gives answer to the message box that comes.
+    ' Serves version (none when Nothing), clicks "Rechercher des mise a jours" and gives answer to the message box that comes,
+    ' or its last button when it has no such answer.
     ' Gives back the box's caption and buttons, then the server's log.
     Private Shared Function CheckForUpdates(version As String, answer As String) As String()
         Dim folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName(), "FRtoTN_Traductor")).FullName
@@ -22,7 +23,8 @@ Public Class UpdateTests
                                                If shown Is Nothing Then Return
                                                Dim buttons As Button() = shown.Controls.OfType(Of Button).ToArray()
                                                box = shown.Text & ": " & String.Join(" ", buttons.Select(Function(b) b.Text))
-                                               buttons.First(Function(b) b.Text = answer).PerformClick()
+                                               Dim chosen As Button = If(buttons.FirstOrDefault(Function(b) b.Text = answer), buttons.Last())
+                                               chosen.PerformClick()
                                            End Sub
                     form.Show()
                     timer.Start()
@@ -42,6 +44,7 @@ Public Class UpdateTests
         Assert.Contains("/FRtoTN_Traductor/version.txt", result(1))
         Assert.DoesNotContain("updateDiscreption.txt", result(1))
         Assert.False(File.Exists(Path.Combine(Application.StartupPath, "version.txt")))
+        Assert.Equal("FRtoTN Traductor: OK", CheckForUpdates(GetType(WindowsForm1_f).Assembly.GetName().Version.ToString() & vbLf, "OK")(0))
     End Sub
 
     <Fact>
