@@ -15,7 +15,6 @@ Public Class UpdateTests
         Dim box As String = Nothing
         Using server As Process = Process.Start(New ProcessStartInfo("python3", "-u -m http.server " & port & " --bind 127.0.0.1 --directory """ & Path.GetDirectoryName(folder) & """") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
             server.StandardOutput.ReadLine()
-            Environment.CurrentDirectory = Application.StartupPath
             Try
                 Using form As New WindowsForm1_f, timer As New Timer With {.Interval = 200}
                     AddHandler timer.Tick, Sub()
