@@ -34,7 +34,6 @@ Partial Class WindowsForm1_f
             End
         End If
         My.Resources.Resources.Culture = CultureInfo.InvariantCulture
-        My.Resources.Resources.Culture = My.Resources.Resources.Culture
         Application.SetCompatibleTextRenderingDefault(False)
         For Each CurrentArg As String In Environment.GetCommandLineArgs
             If Not CurrentArg = Application.ExecutablePath Then
@@ -145,25 +144,25 @@ Partial Class WindowsForm1_f
             check_connection = VelerSoftware_GeneralPlugin_Connecter_Internet.IsConnected()
             If check_connection = True Then
                 Shell("aria2c -d """ & Application.StartupPath & """ " & ConfigurationManager.AppSettings("UpdateServer") & "/FRtoTN_Traductor/version.txt", AppWinStyle.Hide, True)
-                read_versionfile = My.Computer.FileSystem.ReadAllText("" & Application.StartupPath & "/version.txt", System.Text.Encoding.Default)
-                My.Computer.FileSystem.DeleteFile("" & Application.StartupPath & "/version.txt", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                read_versionfile = My.Computer.FileSystem.ReadAllText(Application.StartupPath & "/version.txt", System.Text.Encoding.Default)
+                My.Computer.FileSystem.DeleteFile(Application.StartupPath & "/version.txt", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                 version_software = My.Application.Info.Version.ToString()
                 If New Version(version_software) < New Version(read_versionfile.Trim()) Then
                     Shell("aria2c -d """ & Application.StartupPath & """ " & ConfigurationManager.AppSettings("UpdateServer") & "/FRtoTN_Traductor/updateDiscreption.txt", AppWinStyle.Hide, True)
-                    read_discreption = My.Computer.FileSystem.ReadAllText("" & Application.StartupPath & "/updateDiscreption.txt", System.Text.Encoding.Default)
-                    My.Computer.FileSystem.DeleteFile("" & Application.StartupPath & "/updateDiscreption.txt", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
-                    check_confirm_update = MessageBox.Show("" & "Une nouvelle version disponible peut être installer" & Environment.NewLine & "" & Environment.NewLine & "Version : " & read_versionfile & "" & Environment.NewLine & "Description: " & read_discreption & "" & Environment.NewLine & "" & Environment.NewLine & "Voulez_vous l'installer ?", "FRtoTN Traductor", MessageBoxButtons.YesNo, MessageBoxIcon.Information).ToString
+                    read_discreption = My.Computer.FileSystem.ReadAllText(Application.StartupPath & "/updateDiscreption.txt", System.Text.Encoding.Default)
+                    My.Computer.FileSystem.DeleteFile(Application.StartupPath & "/updateDiscreption.txt", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                    check_confirm_update = MessageBox.Show("Une nouvelle version disponible peut être installer" & Environment.NewLine & Environment.NewLine & "Version : " & read_versionfile & Environment.NewLine & "Description: " & read_discreption & Environment.NewLine & Environment.NewLine & "Voulez_vous l'installer ?", "FRtoTN Traductor", MessageBoxButtons.YesNo, MessageBoxIcon.Information).ToString
                     If check_confirm_update = "Yes" Then
                         Shell("aria2c -d """ & Application.StartupPath & """ " & ConfigurationManager.AppSettings("UpdateServer") & "/FRtoTN_Traductor/Update.exe", AppWinStyle.Hide, True)
                         Application.Exit()
-                        System.Diagnostics.Process.Start("" & Application.StartupPath & "/Updater.exe")
+                        Process.Start(Application.StartupPath & "/Updater.exe")
                     End If
                 Else
-                    MessageBox.Show("" & "Vous avez la derrnière version du logiciel" & Environment.NewLine & "Version : " & read_versionfile & "", "FRtoTN Traductor", MessageBoxButtons.OK, MessageBoxIcon.Information).ToString()
+                    MessageBox.Show("Vous avez la derrnière version du logiciel" & Environment.NewLine & "Version : " & read_versionfile, "FRtoTN Traductor", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
 
             Else
-                MessageBox.Show("Please connect to the internet then retry again", "FRtoTN Traductor", MessageBoxButtons.OK, MessageBoxIcon.Exclamation).ToString()
+                MessageBox.Show("Please connect to the internet then retry again", "FRtoTN Traductor", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, "FRtoTN", MessageBoxButtons.OK, MessageBoxIcon.Error)
