@@ -3,10 +3,7 @@ Imports System.Text.RegularExpressions
 Partial Class WindowsForm1_f
 
     Public Shared ALL_ARGUMENTS_APPLICATIONS As String() = {}
-    Public txt1 As String
-    Public check_connection As Boolean
     Public read_versionfile As String
-    Public version_software As String
     Public read_discreption As String
     Public check_confirm_update As String
 
@@ -47,8 +44,7 @@ Partial Class WindowsForm1_f
 
     Public Sub traduction(sender As Object, e As EventArgs) Handles button2.Click
         Try
-            txt1 = richTextBox1.Text
-            richTextBox2.Text = "" & txt1 & ""
+            richTextBox2.Text = richTextBox1.Text
             richTextBox2.Text = richTextBox2.Text.Replace("Barcelone", "Barchalouna")
             richTextBox2.Text = richTextBox2.Text.Replace("j'aime", "ana inhib")
             richTextBox2.Text = richTextBox2.Text.Replace("aime", "inhib")
@@ -141,13 +137,11 @@ Partial Class WindowsForm1_f
 
     Public Sub update(sender As Object, e As EventArgs) Handles button3.Click
         Try
-            check_connection = VelerSoftware_GeneralPlugin_Connecter_Internet.IsConnected()
-            If check_connection = True Then
+            If VelerSoftware_GeneralPlugin_Connecter_Internet.IsConnected() Then
                 Shell("aria2c -d """ & Application.StartupPath & """ " & ConfigurationManager.AppSettings("UpdateServer") & "/FRtoTN_Traductor/version.txt", AppWinStyle.Hide, True)
                 read_versionfile = My.Computer.FileSystem.ReadAllText(Application.StartupPath & "/version.txt", System.Text.Encoding.Default)
                 My.Computer.FileSystem.DeleteFile(Application.StartupPath & "/version.txt", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
-                version_software = My.Application.Info.Version.ToString()
-                If New Version(version_software) < New Version(read_versionfile.Trim()) Then
+                If My.Application.Info.Version < New Version(read_versionfile.Trim()) Then
                     Shell("aria2c -d """ & Application.StartupPath & """ " & ConfigurationManager.AppSettings("UpdateServer") & "/FRtoTN_Traductor/updateDiscreption.txt", AppWinStyle.Hide, True)
                     read_discreption = My.Computer.FileSystem.ReadAllText(Application.StartupPath & "/updateDiscreption.txt", System.Text.Encoding.Default)
                     My.Computer.FileSystem.DeleteFile(Application.StartupPath & "/updateDiscreption.txt", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
